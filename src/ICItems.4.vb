@@ -197,14 +197,6 @@ Partial Public Class ICItems
 
     End Sub
 
-    ''' <summary>
-    ''' Doubles each single quote so the value can sit inside a single-quoted SQL literal. For
-    ''' example O'Neil becomes O''Neil.
-    ''' </summary>
-    Private Function SqlText(ByVal value As String) As String
-        Return Replace(value, "'", "''")
-    End Function
-
     Private Sub cmdDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDel.Click
         Dim f As Integer
         Dim f1 As Integer
