@@ -40,7 +40,7 @@ Partial Public Class ICItems
         AlowEdt = Mid(sAccess, 2, 1) = "1"
         AlowDel = Mid(sAccess, 3, 1) = "1"
         AlowPrnt = Mid(sAccess, 4, 1) = "1"
-        CondTop = "top 50"
+        CondTop = "limit 50"
         Call binditemCtrl()
         Call BindBrands()
         Call BindCategories()
@@ -182,7 +182,7 @@ Partial Public Class ICItems
         itempict.ImageLocation = bmppath
         On Error GoTo 0
 
-        mQuery = "select a.brancode,a.brandesc,a.brancurrency,isnull(b.prprice,0) as prprice,isnull(b.whprice,0) as whprice,isnull(b.staxpct,0) as staxpct from "
+        mQuery = "select a.brancode,a.brandesc,a.brancurrency,ifnull(b.prprice,0) as prprice,ifnull(b.whprice,0) as whprice,ifnull(b.staxpct,0) as staxpct from "
         ' Quotes in the item code are doubled to keep the SQL literal intact. The left join lists
         ' every branch even when it has no rate row, with prices and tax shown as 0.
         mQuery = mQuery & "(adbranches a left join icitemrate b on b.brancode=a.brancode and b.itemcode='" & Replace(Trim(itemcode.Text), "'", "''") & "') "

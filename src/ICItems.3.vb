@@ -81,7 +81,7 @@ Partial Public Class ICItems
         ' Trim is needed because Str puts a leading space before positive numbers.
         If Len(Trim(itemcode.Text)) <= 0 Then
             Dim itemnumber As Double = 0
-            mQuery = "select max(isnull(itemnumber,0)) as itemnumber from icitems "
+            mQuery = "select max(ifnull(itemnumber,0)) as itemnumber from icitems "
             Dim tbl As DataTable = getdata(dsnCompType, dsnCompStr, mQuery)
             If tbl.Rows.Count <= 0 Then
             ElseIf IsDBNull(tbl.Rows(0).Item("itemnumber")) Then

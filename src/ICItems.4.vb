@@ -258,8 +258,8 @@ Partial Public Class ICItems
     ''' </summary>
     Private Sub FindNow()
         ctrlcode.Text = CStr(ctrldesc.SelectedValue)
-        ' CondTop is put in front of the column list for one search only and is cleared below.
-        mFindQuery = "select " + CondTop + " a.itemcode,a.RefItemCode,a.itemdesc,b.branddesc "
+        ' CondTop is put at the end of the query for one search only and is cleared below.
+        mFindQuery = "select a.itemcode,a.RefItemCode,a.itemdesc,b.branddesc "
         mFindQuery = mFindQuery + "from icitems" & sYearTag & " a left join icitembrands b on b.brandcode=a.brandcode "
         ' Cancelled items never appear in search results.
         mFindQuery = mFindQuery + "where (a.iscancel is null or a.iscancel<=0) "
@@ -277,7 +277,7 @@ Partial Public Class ICItems
             mFindQuery = mFindQuery & "or a.aliasname4 like '%" & SqlText(Trim(FindStr.Text)) & "%' "
             mFindQuery = mFindQuery & ") "
         End If
-        mFindQuery = mFindQuery & "order by a.itemcode "
+        mFindQuery = mFindQuery & "order by a.itemcode " & CondTop
 
         CondTop = ""
         dtFindHelpData = New DataTable("FindHelpData")
