@@ -364,6 +364,19 @@ Partial Public Class ICItems
     Private Sub CompanyProfileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CompanyProfileToolStripMenuItem.Click
         If GridFind.Rows.Count <= 0 Then
             MsgBox("No Data Exist to Export!")
+            Exit Sub
+        End If
+        ' The rows shown in the find grid go to a CSV file, with the column names as header line.
+        Dim csv = Function(values As IEnumerable(Of Object)) String.Join(",", From v In values Select """" & Replace(CStr(v), """", """""") & """")
+        Dim lines As New List(Of String)
+        lines.Add(csv(From c As DataGridViewColumn In GridFind.Columns Select c.HeaderText))
+        For Each r As DataGridViewRow In GridFind.Rows
+            lines.Add(csv(From c As DataGridViewCell In r.Cells Select c.FormattedValue))
+        Next
+        SaveFileDialog1.DefaultExt = "csv"
+        SaveFileDialog1.Filter = "CSV Files (*.csv)|*.csv"
+        If SaveFileDialog1.ShowDialog = DialogResult.OK Then
+            File.WriteAllLines(SaveFileDialog1.FileName, lines)
         End If
 
     End Sub
