@@ -15,6 +15,9 @@ Public Class PictureTests
         F.cmdEdt.PerformClick()
         Answer(AddressOf F.PictPick.PerformClick, picked, "{ENTER}")
         Assert.Equal(40, F.itempict.Image.Width)
+        Clipboard.SetText("no picture")
+        F.PictPaste.PerformClick()
+        Assert.Equal(40, F.itempict.Image.Width)
         F.cmdSav.PerformClick()
         Using web As New Net.WebClient
             Assert.Equal(40, Image.FromStream(New IO.MemoryStream(web.DownloadData(MWeb_URL_Items & "items_P12.jpg"))).Width)
