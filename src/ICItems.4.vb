@@ -366,6 +366,9 @@ Partial Public Class ICItems
             MsgBox("No Data Exist to Export!")
             Exit Sub
         End If
+        SaveFileDialog1.DefaultExt = "csv"
+        SaveFileDialog1.Filter = "CSV Files (*.csv)|*.csv"
+        If SaveFileDialog1.ShowDialog <> DialogResult.OK Then Exit Sub
         ' The rows shown in the find grid go to a CSV file, with the column names as header line.
         Dim csv = Function(values As IEnumerable(Of Object)) String.Join(",", From v In values Select """" & Replace(CStr(v), """", """""") & """")
         Dim lines As New List(Of String)
@@ -373,11 +376,7 @@ Partial Public Class ICItems
         For Each r As DataGridViewRow In GridFind.Rows
             lines.Add(csv(From c As DataGridViewCell In r.Cells Select c.FormattedValue))
         Next
-        SaveFileDialog1.DefaultExt = "csv"
-        SaveFileDialog1.Filter = "CSV Files (*.csv)|*.csv"
-        If SaveFileDialog1.ShowDialog = DialogResult.OK Then
-            File.WriteAllLines(SaveFileDialog1.FileName, lines)
-        End If
+        File.WriteAllLines(SaveFileDialog1.FileName, lines)
 
     End Sub
 
