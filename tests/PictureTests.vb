@@ -1,19 +1,23 @@
 Public Class PictureTests
     Inherits Kit
 
+    Private Shared Function Picked() As String
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "icitems-pick.png")
+        Using b As New Bitmap(40, 30)
+            b.Save(file)
+        End Using
+        Return file
+    End Function
+
     <Fact>
     Sub PickedPictureIsUploadedOnSaveShownFromTheWebDownloadedAndCleared()
-        Dim dir = IO.Path.GetTempPath()
-        Dim picked = IO.Path.Combine(dir, "icitems-pick.png"), saved = IO.Path.Combine(dir, "icitems-download.jpg")
-        Using b As New Bitmap(40, 30)
-            b.Save(picked)
-        End Using
+        Dim saved = IO.Path.Combine(IO.Path.GetTempPath(), "icitems-download.jpg")
         IO.File.Delete(saved)
         Item("P 1/2", "Pen", "R1")
         Open()
         View("P 1/2")
         F.cmdEdt.PerformClick()
-        Answer(AddressOf F.PictPick.PerformClick, picked, "{ENTER}")
+        Answer(AddressOf F.PictPick.PerformClick, Picked(), "{ENTER}")
         Assert.Equal(40, F.itempict.Image.Width)
         Clipboard.SetText("no picture")
         F.PictPaste.PerformClick()
@@ -30,5 +34,20 @@ Public Class PictureTests
         F.cmdEdt.PerformClick()
         F.PictClear.PerformClick()
         Assert.Null(F.itempict.Image)
+    End Sub
+
+    <Fact>
+    Sub PickWantsACodeFirstAndAFailedUploadIsReportedAfterTheItemIsSaved()
+        Item("1", "Pen", "R1")
+        Open()
+        F.cmdNew.PerformClick()
+        Assert.Equal({"Invalid Item Code, please enter itemcode first!"}, Answer(AddressOf F.PictPick.PerformClick, DialogResult.OK))
+        View("1")
+        F.cmdEdt.PerformClick()
+        Answer(AddressOf F.PictPick.PerformClick, Picked(), "{ENTER}")
+        MFTP_Password_items = "wrong"
+        F.itemdesc.Text = "Pen 2"
+        Assert.StartsWith("Error in Picture Saving : ", Assert.Single(Answer(AddressOf F.cmdSav.PerformClick, DialogResult.OK)))
+        Assert.Equal({"Pen 2"}, Rows("select itemdesc from icitems"))
     End Sub
 End Class
