@@ -10,6 +10,10 @@ Public MustInherit Class Kit
     Protected F As ICItems
 
     Sub New()
+        ' Mono's WinForms context keeps the context it was first loaded under and puts it back after each
+        ' Application.Run. Loaded inside a test, that is xunit's context of the test, which then counts the
+        ' picture downloads and may wait on them for ever; so load it here, before the test runs.
+        WindowsFormsSynchronizationContext.AutoInstall = True
         LoadSettings()
         For Each t In {"icitems", "icitemrate", "ictran"}
             Sql("delete from " & t)
