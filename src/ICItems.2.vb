@@ -154,14 +154,16 @@ Partial Public Class ICItems
             hscode.Text = ""
             propcostrate.Text = 0
             refitemcode.Text = ""
-            ' With no current record the sub ends here, before the picture and branch grid are
-            ' reloaded.
-            If CurRec <= 0 Then Exit Sub
-            xitmData = GetItems(itemcode.Text)
-            ' If no item matches, the cleared fields stay and the picture and grid keep their
-            ' previous content.
-            If xitmData.Rows.Count < 1 Then Exit Sub
-            Call Retr_Item()
+            ' With no current record no item is looked up. In browse mode the sub ends here, before
+            ' the picture and branch grid are reloaded; a new item reloads them for its blank code.
+            If CurRec <= 0 And AddMode = Nothing Then Exit Sub
+            If CurRec > 0 Then
+                xitmData = GetItems(itemcode.Text)
+                ' If no item matches, the cleared fields stay and the picture and grid keep their
+                ' previous content.
+                If xitmData.Rows.Count < 1 Then Exit Sub
+                Call Retr_Item()
+            End If
         End If
 
 

@@ -55,20 +55,6 @@ Partial Public Class ICItems
                 ElseIf Val(tbl.Rows(0).Item("cnt")) > 0 Then
                     MsgBox("Invalid New Item Code, it already exist", MsgBoxStyle.OkOnly, "WARNING")
                     misErrors += 1
-                Else
-                    ' The rows are renamed before the main update because that update and the
-                    ' branch rates look up the row by the new code.
-                    If Val(itemid.Text) <> 0 Then
-                        mQuery = "Update icitems" & sYearTag & " Set "
-                        mQuery = mQuery & "olditemcode='" & SqlText(Trim(olditemcode.Text)) & "',"
-                        mQuery = mQuery & "itemcode='" & SqlText(Trim(itemcode.Text)) & "' where itemcode='" & SqlText(Trim(olditemcode.Text)) & "' "
-                        mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery)
-                        If Len(Trim(mErrMessage)) > 0 Then MsgBox(mErrMessage & " - " & mQuery) : Exit Sub
-                        mQuery = "Update icitemrate" & sYearTag & " Set "
-                        mQuery = mQuery & "itemcode='" & SqlText(Trim(itemcode.Text)) & "' where itemcode='" & SqlText(Trim(olditemcode.Text)) & "' "
-                        mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery)
-                        If Len(Trim(mErrMessage)) > 0 Then MsgBox(mErrMessage & " - " & mQuery) : Exit Sub
-                    End If
                 End If
             End If
         End If
@@ -102,9 +88,9 @@ Partial Public Class ICItems
         If misErrors > 0 Then
             itemdesc.Focus() : Exit Sub
         End If
-        If Val(itemid.Text) <> 0 Then
+        If misErrors <= 0 Then
             ' Both uniqueness checks skip the item's own row by itemid and ignore cancelled rows.
-            ' They run only for items that already have an itemid.
+            ' A new item has itemid 0, so every uncancelled row is checked.
             mQuery = "Select itemcode from icitems" & sYearTag & " where itemcode='" & SqlText(itemcode.Text) & "' and itemid<>" & Val(itemid.Text) & " and (iscancel is null or iscancel<=0) "
             Dim tbl As DataTable = getdata(dsnCompType, dsnCompStr, mQuery)
             If tbl.Rows.Count <= 0 Then
@@ -124,6 +110,21 @@ Partial Public Class ICItems
         End If
         If misErrors > 0 Then
             itemdesc.Focus() : Exit Sub
+        End If
+        If Trim(itemcode.Text) <> Trim(olditemcode.Text) And Len(Trim(olditemcode.Text)) > 0 Then
+            ' The rows are renamed once every check has passed, and before the main update because
+            ' that update and the branch rates look up the row by the new code.
+            If Val(itemid.Text) <> 0 Then
+                mQuery = "Update icitems" & sYearTag & " Set "
+                mQuery = mQuery & "olditemcode='" & SqlText(Trim(olditemcode.Text)) & "',"
+                mQuery = mQuery & "itemcode='" & SqlText(Trim(itemcode.Text)) & "' where itemcode='" & SqlText(Trim(olditemcode.Text)) & "' "
+                mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery)
+                If Len(Trim(mErrMessage)) > 0 Then MsgBox(mErrMessage & " - " & mQuery) : Exit Sub
+                mQuery = "Update icitemrate" & sYearTag & " Set "
+                mQuery = mQuery & "itemcode='" & SqlText(Trim(itemcode.Text)) & "' where itemcode='" & SqlText(Trim(olditemcode.Text)) & "' "
+                mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery)
+                If Len(Trim(mErrMessage)) > 0 Then MsgBox(mErrMessage & " - " & mQuery) : Exit Sub
+            End If
         End If
         mQuery = "itemcode='" & SqlText(Trim(itemcode.Text)) & "' "
         ' If no row with this code exists, a bare row is inserted first so the update below has a

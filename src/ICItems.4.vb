@@ -193,7 +193,7 @@ Partial Public Class ICItems
 
         x.Save(sStartupPath & "\pictures\" & searchstring & ".jpg")
         ' Reloads the picture from the file just written, so the box shows what was saved to disk.
-        itempict.Image = Image.FromFile(sStartupPath & "\pictures\" & searchstring & ".jpg")
+        itempict.Image = Image.FromStream(New MemoryStream(File.ReadAllBytes(sStartupPath & "\pictures\" & searchstring & ".jpg")))
 
     End Sub
 
@@ -241,6 +241,7 @@ Partial Public Class ICItems
                 ' The item's rate rows for this year are flagged cancelled as well.
                 mQuery = "update icitemrate" & sYearTag & " set iscancel=1 where itemcode='" & SqlText(itemcode.Text) & "' "
                 mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery)
+                If Len(Trim(mErrMessage)) > 0 Then MsgBox("Cancellation Failed ...... " & Trim(mErrMessage)) : Exit Sub
 
                 MsgBox("Code deleted Seccessfully!")
                 ' Clears the code so the cancelled item is no longer the current one.

@@ -4,6 +4,7 @@ Public Class SaveTests
     <Fact>
     Sub NewItemWithBlankCodeGetsTheNextNumberAndARateRowPerBranch()
         Item("41", "Pen", "R41")
+        Sql("insert into icitemrate values('41',1,'USD',9,9,5,0)")
         Open()
         View("41")
         F.cmdNew.PerformClick()
@@ -11,11 +12,10 @@ Public Class SaveTests
         F.refitemcode.Text = "R42"
         F.hscode.Text = "4820.10"
         F.branddesc.SelectedIndex = 1
-        F.DataGridView2.Rows(0).Cells("prprice").Value = 3
         F.DataGridView2.Rows(1).Cells("prprice").Value = 7
         F.cmdSav.PerformClick()
         Assert.Equal({"42 Ruler FG 2 Globex 4820.10 admin"}, Rows("select itemnumber,itemdesc,ctrlcode,brandcode,branddesc,hscode,entruser from icitems where itemcode='42'"))
-        Assert.Equal({"1 3", "2 7"}, Rows("select brancode,prprice from icitemrate where itemcode='42' order by brancode"))
+        Assert.Equal({"1 0", "2 7"}, Rows("select brancode,prprice from icitemrate where itemcode='42' order by brancode"))
         Assert.Equal("", F.itemcode.Text)
         Assert.True(F.cmdNew.Enabled)
     End Sub
@@ -38,6 +38,18 @@ Public Class SaveTests
         Item("1", "Pen", "R1")
         Item("2", "Ink", "R2")
         Open()
+        ' A new code with a taken reference code renames nothing; a new item with it is not added.
+        View("1")
+        F.cmdEdt.PerformClick()
+        F.itemcode.Text = "3"
+        F.refitemcode.Text = "R2"
+        Assert.Equal({"Reference Item Code already exist for another Code, Please enter a new one!"}, Answer(AddressOf F.cmdSav.PerformClick, DialogResult.OK))
+        F.cmdRev.PerformClick()
+        F.cmdNew.PerformClick()
+        F.itemdesc.Text = "Ink"
+        F.hscode.Text = "4820.10"
+        F.refitemcode.Text = "R2"
+        Assert.Equal({"Reference Item Code already exist for another Code, Please enter a new one!"}, Answer(AddressOf F.cmdSav.PerformClick, DialogResult.OK))
         Dim cases As New Dictionary(Of String, Action) From {
             {"Descripton not properly entered!", Sub() F.itemdesc.Text = " "},
             {"Invalid HS Code, it is mandatory, please select appropriate HS Code!", Sub() F.hscode.Text = ""},
@@ -53,6 +65,7 @@ Public Class SaveTests
             Assert.True(F.cmdSav.Enabled)
         Next
         Assert.Equal({"1 Pen R1", "2 Ink R2"}, Rows("select itemcode,itemdesc,refitemcode from icitems where updtuser is null order by 1"))
+        Assert.Equal({"2"}, Rows("select count(*) from icitems"))
     End Sub
 
     <Fact>
