@@ -252,6 +252,7 @@ Partial Public Class ICItems
         hscode.ReadOnly = True
         h_hscode.Enabled = AddMode >= 1
         propcostrate.ReadOnly = AddMode < 1
+        refitemcode.ReadOnly = AddMode < 1
         ' This block and the one below run after the general settings above, so their values for
         ' itemdesc, Inactive and branddesc are the ones that last.
         If AddMode = Nothing Then
@@ -275,8 +276,6 @@ Partial Public Class ICItems
             itemdesc.ReadOnly = False
             Inactive.Enabled = True
             branddesc.Enabled = True
-            ' refitemcode's read-only state is set only here, on entering add or edit mode.
-            refitemcode.ReadOnly = AddMode < 1
             If itemcode.ReadOnly = False Then
                 itemcode.Focus()
             Else

@@ -135,7 +135,7 @@ Partial Public Class ICItems
             mQuery = "Insert Into icitems" & sYearTag & ""
             mQuery = mQuery & "(itemcode,itemnumber,iscancel,cancuser,cancdttm,entruser,entrdttm) "
             mQuery = mQuery & "values('" & SqlText(Trim(itemcode.Text)) & "'," & Val(itemcode.Text) & ","
-            mQuery = mQuery & "0,'','','" & sUserId & "','" & Format(Now, "yyyy/MM/dd hh:mm") & "'"
+            mQuery = mQuery & "0,'','','" & sUserId & "','" & Format(Now, "yyyy/MM/dd HH:mm") & "'"
             mQuery = mQuery & ")"
             mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery)
             If Len(Trim(mErrMessage)) > 0 Then
@@ -182,7 +182,7 @@ Partial Public Class ICItems
             mQuery = mQuery & "iscancel=0,cancuser='',cancdttm='',"
 
             mQuery = mQuery & "updtuser='" & sUserId & "',"
-            mQuery = mQuery & "updtdttm='" & Format(Now, "yyyy/MM/dd hh:mm") & "' "
+            mQuery = mQuery & "updtdttm='" & Format(Now, "yyyy/MM/dd HH:mm") & "' "
             mQuery = mQuery & "Where itemcode='" & SqlText(itemcode.Text) & "' "
             mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery)
             If Len(Trim(mErrMessage)) > 0 Then

@@ -163,9 +163,9 @@ Partial Public Class ICItems
         openFile.InitialDirectory = sStartupPath & "\images"
 
         If openFile.ShowDialog() = DialogResult.OK Then
-            itempict.Image = Image.FromFile(openFile.FileName)
-            openFile.Dispose()
+            itempict.Image = Image.FromStream(New MemoryStream(File.ReadAllBytes(openFile.FileName)))
         End If
+        openFile.Dispose()
 
     End Sub
 
@@ -226,9 +226,9 @@ Partial Public Class ICItems
                 misErrors = VariantType.Empty
                 mErrMessage = ""
                 ' The item row is not removed. It is flagged cancelled and stamped with the user
-                ' and time. The format "yyyyMMdd hhmm" uses the 12-hour hour, so 15:05 is written
-                ' as 0305.
-                mQuery = "update ICItems set iscancel=1,cancuser='" & sUserId & "',cancdttm='" & Format(Now, "yyyyMMdd hhmm") & "' where itemcode='" & SqlText(itemcode.Text) & "' "
+                ' and time. The format "yyyyMMdd HHmm" uses the 24-hour hour, so 15:05 is written
+                ' as 1505.
+                mQuery = "update ICItems set iscancel=1,cancuser='" & sUserId & "',cancdttm='" & Format(Now, "yyyyMMdd HHmm") & "' where itemcode='" & SqlText(itemcode.Text) & "' "
                 mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery)
 
                 ' If the item update fails, the rate rows are left untouched.
