@@ -362,7 +362,7 @@ Partial Public Class ICItems
         FindNow()
     End Sub
 
-    Private Sub CompanyProfileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CompanyProfileToolStripMenuItem.Click
+    Private Sub ExportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportToolStripMenuItem.Click
         If GridFind.Rows.Count <= 0 Then
             MsgBox("No Data Exist to Export!")
             Exit Sub

@@ -50,11 +50,11 @@ Public Class OpenAndFindTests
         Open()
         Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "icitems-export.csv")
         IO.File.Delete(file)
-        Assert.Empty(Answer(AddressOf F.CompanyProfileToolStripMenuItem.PerformClick, file, "{ENTER}"))
+        Assert.Empty(Answer(AddressOf F.ExportToolStripMenuItem.PerformClick, file, "{ENTER}"))
         Assert.Equal({"""itemcode"",""RefItemCode"",""itemdesc"",""branddesc""", """1"",""R1"",""Pen """"fine"""""",""Acme""", """2"",""R2"",""Laptop"",""Globex"""}, IO.File.ReadAllLines(file))
         IO.File.Delete(file)
         F.FindStr.Text = "nothing like this"
-        Assert.Equal({"No Data Exist to Export!"}, Answer(AddressOf F.CompanyProfileToolStripMenuItem.PerformClick, DialogResult.OK))
+        Assert.Equal({"No Data Exist to Export!"}, Answer(AddressOf F.ExportToolStripMenuItem.PerformClick, DialogResult.OK))
         Assert.False(IO.File.Exists(file))
     End Sub
 
