@@ -203,7 +203,7 @@ Partial Public Class ICItems
         Dim response As Object
 
         ' Cancelling is only possible while viewing a loaded record, not in edit mode.
-        If AddMode = VariantType.Empty Then
+        If AddMode = 0 Then
             f1 = 0
             f = 0
 
@@ -223,7 +223,7 @@ Partial Public Class ICItems
 
             response = MsgBox("Are You Sure, Delete this Item ?", MsgBoxStyle.YesNo, "Question")
             If response = MsgBoxResult.Yes Then
-                misErrors = VariantType.Empty
+                misErrors = 0
                 mErrMessage = ""
                 ' The item row is not removed. It is flagged cancelled and stamped with the user
                 ' and time. The format "yyyyMMdd HHmm" uses the 24-hour hour, so 15:05 is written
@@ -347,8 +347,8 @@ Partial Public Class ICItems
         If Len(Trim(itemcode.Text)) <> 0 Then
             ' Switches to view mode before the refresh, so the combo text handlers do not
             ' overwrite the codes as the record loads.
-            CurRec = VariantType.Null
-            AddMode = VariantType.Empty
+            CurRec = 1
+            AddMode = 0
             RefrForm()
             ActiForm()
         End If

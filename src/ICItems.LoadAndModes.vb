@@ -129,7 +129,7 @@ Partial Public Class ICItems
 
         ' The fields are cleared in browse mode and for a new item (AddMode 1, CurRec 0). An edit
         ' skips this, so the loaded values stay for editing.
-        If (AddMode = Nothing Or (AddMode = VariantType.Null And CurRec = Nothing)) Then
+        If (AddMode = Nothing Or (AddMode = 1 And CurRec = Nothing)) Then
             itemid.Text = 0
             olditemcode.Text = ""
             itemdesc.Text = ""
@@ -314,15 +314,15 @@ Partial Public Class ICItems
         ' new item.
         itemcode.Text = ""
         CurRec = Nothing
-        AddMode = VariantType.Null
+        AddMode = 1
         Call RefrForm()
         Call ActiForm()
     End Sub
     Private Sub cmdEdt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEdt.Click
-        AddMode = VariantType.Null
+        AddMode = 1
         ' CurRec becomes 1, which keeps it above 0 and marks this as an edit. RefrForm is not
         ' called, so the displayed values become the ones being edited.
-        CurRec = VariantType.Null
+        CurRec = 1
         Call ActiForm()
     End Sub
 

@@ -53,14 +53,13 @@ Partial Public Class ICItems
     Friend WithEvents h_hscode As Button
 
     ''' <summary>
-    ''' VariantType is an enumeration, so each of these fields starts at its zero value,
-    ''' VariantType.Empty, until it is assigned.
+    ''' Each of these fields starts at 0 until it is assigned.
     ''' </summary>
-    Dim ActiInit As VariantType
-    Dim CurRec, AddMode As VariantType
-    Dim misErrors As VariantType
+    Dim ActiInit As Integer
+    Dim CurRec, AddMode As Integer
+    Dim misErrors As Integer
     Dim mQuery As String
-    Dim MaxCode, CurrCode As VariantType
+    Dim MaxCode, CurrCode As Integer
     Dim dbFindAdapter As SqlClient.SqlDataAdapter
     Dim dtFindHelpData As DataTable
     Dim mFindQuery As String
