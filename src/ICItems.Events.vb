@@ -182,7 +182,6 @@ Partial Public Class ICItems
         ' Nothing changes when the clipboard holds no image, apart from the flag set above.
         If x Is Nothing Then Exit Sub
         itempict.Image = x
-        searchstring = ""
         searchstring = Trim(itemcode.Text)
         ' The file name is the trimmed item code with spaces, hyphens, slashes and line breaks
         ' removed. For example "AB-12/3 X" becomes "AB123X.jpg".
@@ -199,12 +198,10 @@ Partial Public Class ICItems
 
     Private Sub cmdDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDel.Click
         Dim f As Integer
-        Dim f1 As Integer
         Dim response As Object
 
         ' Cancelling is only possible while viewing a loaded record, not in edit mode.
         If AddMode = 0 Then
-            f1 = 0
             f = 0
 
             ' Looks in this year's transaction table for any row with this item code that is not
@@ -281,7 +278,6 @@ Partial Public Class ICItems
         mFindQuery = mFindQuery & "order by a.itemcode " & CondTop
 
         CondTop = ""
-        dtFindHelpData = New DataTable("FindHelpData")
         dtFindHelpData = getdata(dsnCompType, dsnCompStr, mFindQuery)
         GridFind.DataSource = dtFindHelpData.DefaultView
         ' Grid columns are styled by position. Their order follows the select list above: code,

@@ -15,7 +15,7 @@ Partial Public Class ICItems
         ' Other controls, such as the grid and buttons, keep their normal Enter handling.
         Select Case nwkey
             Case Keys.Enter
-                fcs = ActiveControl.GetType().Name.Trim().ToString().ToUpper()
+                fcs = ActiveControl.GetType().Name.Trim().ToUpper()
                 If fcs = "TextBox".ToUpper() Then
                     SendKeys.Send("{tab}")
                     Return True

@@ -250,7 +250,7 @@ Partial Public Class ICItems
                     sErrMessage = ""
                     sErrMessage = UploadFile(sStartupPath & "\documents\" & fname, MFTP_HostName_items & "/" & fname, MFTP_UserName_items, MFTP_Password_items)
                 Catch ex As Exception
-                    MsgBox(ex.Message.ToString)
+                    MsgBox(ex.Message)
                 End Try
                 ' An upload failure is only reported and does not stop the form from being reset
                 ' below.
